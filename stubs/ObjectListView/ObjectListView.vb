@@ -1,8 +1,6 @@
 ' Stand-in for the ObjectListView library (namespace BrightIdeasSoftware), which no package
 ' registry here serves. It holds only the members that frmMain calls: each model object becomes
 ' one row whose cells show the properties that the columns' AspectName names.
-Imports System.Collections
-Imports System.Collections.Generic
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Windows.Forms
