@@ -47,8 +47,8 @@ Public Module SerialEvents
                     If field.FieldType Is GetType(SerialPort) AndAlso field.GetValue(form) IsNot Nothing Then ports.Add(CType(field.GetValue(form), SerialPort))
                 Next
             Next
-        Catch ex As InvalidOperationException
-            ' The list of open forms changed while it was read.
+        Catch ex As Exception
+            ' The list of open forms changed while it was read; the next pass reads it again.
         End Try
         Return ports.ToArray()
     End Function

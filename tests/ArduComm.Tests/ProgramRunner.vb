@@ -11,15 +11,28 @@ Friend Class ProgramRunner
     Implements IDisposable
 
     Public ReadOnly Console As New StringWriter()
-    Private ReadOnly program As Thread
+    Private Shared ReadOnly runs As New Concurrent.BlockingCollection(Of String())()
+    Private Shared ReadOnly ended As New AutoResetEvent(False)
+    Private Shared ReadOnly program As Thread = StartProgramThread()
     Private form As Form
+
+    ' One thread runs the program each time, as Mono's Windows Forms posts to the first UI thread.
+    Private Shared Function StartProgramThread() As Thread
+        Dim t As New Thread(Sub()
+                                For Each args As String() In runs.GetConsumingEnumerable()
+                                    GetType(frmMain).Assembly.EntryPoint.Invoke(Nothing, New Object() {args})
+                                    ended.Set()
+                                Next
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        Return t
+    End Function
 
     Public Sub New(ParamArray args As String())
         System.Console.SetOut(TextWriter.Synchronized(Me.Console))
-        program = New Thread(Sub() GetType(frmMain).Assembly.EntryPoint.Invoke(Nothing, New Object() {args}))
-        program.SetApartmentState(ApartmentState.STA)
-        program.IsBackground = True
-        program.Start()
+        runs.Add(args)
     End Sub
 
     Public Function MainForm(Of T As Form)() As T
@@ -47,7 +60,7 @@ Friend Class ProgramRunner
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If form IsNot Nothing AndAlso Not form.IsDisposed Then form.BeginInvoke(New Action(AddressOf form.Close))
-        program.Join(10000)
+        ended.WaitOne(10000)
         System.Console.SetOut(New StreamWriter(System.Console.OpenStandardOutput()) With {.AutoFlush = True})
     End Sub
 End Class
