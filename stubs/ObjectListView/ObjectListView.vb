@@ -19,7 +19,6 @@ Namespace BrightIdeasSoftware
 
         Public Sub SetObjects(collection As IEnumerable)
             Items.Clear()
-            If collection Is Nothing Then Return
             For Each modelObject As Object In collection
                 AddObject(modelObject)
             Next
@@ -28,14 +27,12 @@ Namespace BrightIdeasSoftware
         Public Sub AddObject(modelObject As Object)
             Dim row As New OLVListItem(modelObject)
             For i As Integer = 0 To Columns.Count - 1
-                Dim column As OLVColumn = TryCast(Columns(i), OLVColumn)
-                Dim text As String = If(column Is Nothing, "", column.GetAspectText(modelObject))
+                Dim text As String = DirectCast(Columns(i), OLVColumn).GetAspectText(modelObject)
                 If i = 0 Then row.Text = text Else row.SubItems.Add(text)
             Next
-            Dim first As OLVColumn = If(Columns.Count > 0, TryCast(Columns(0), OLVColumn), Nothing)
-            If first IsNot Nothing AndAlso first.ImageGetter IsNot Nothing Then
-                row.ImageKey = CStr(first.ImageGetter.Invoke(modelObject))
-            End If
+            ' The first column's ImageGetter gives the row's image key in SmallImageList.
+            Dim getter As ImageGetterDelegate = DirectCast(Columns(0), OLVColumn).ImageGetter
+            If getter IsNot Nothing Then row.ImageKey = CStr(getter.Invoke(modelObject))
             If RowFormatter IsNot Nothing Then RowFormatter.Invoke(row)
             Items.Add(row)
         End Sub
@@ -52,17 +49,15 @@ Namespace BrightIdeasSoftware
 
         Public Property AspectName As String
         Public Property CellPadding As Rectangle?
-        Public Property MaximumWidth As Integer = -1
-        Public Property MinimumWidth As Integer = -1
+        Public Property MaximumWidth As Integer
+        Public Property MinimumWidth As Integer
         Public Property FillsFreeSpace As Boolean
         Public Property ImageGetter As ImageGetterDelegate
 
         ' An AspectName that names no property of the object gives an empty cell.
         Friend Function GetAspectText(modelObject As Object) As String
-            If modelObject Is Nothing OrElse String.IsNullOrEmpty(AspectName) Then Return ""
-            Dim prop = modelObject.GetType().GetProperty(AspectName)
-            If prop Is Nothing Then Return ""
-            Return Convert.ToString(prop.GetValue(modelObject, Nothing))
+            Dim aspect As Reflection.PropertyInfo = modelObject.GetType().GetProperty(AspectName)
+            Return If(aspect Is Nothing, "", Convert.ToString(aspect.GetValue(modelObject, Nothing)))
         End Function
     End Class
 

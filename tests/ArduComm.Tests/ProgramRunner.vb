@@ -4,8 +4,9 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Starts the program as its user does, through its entry point (My.Application) on a thread of
-''' its own, and hands back the main form once it is shown. Console output is captured meanwhile.
+''' Starts the program as its user does, through its entry point (My.Application) on the test
+''' process's UI thread, and hands back the main form once it is shown. Console output is captured
+''' meanwhile.
 ''' </summary>
 Friend Class ProgramRunner
     Implements IDisposable
@@ -16,7 +17,8 @@ Friend Class ProgramRunner
     Private Shared ReadOnly program As Thread = StartProgramThread()
     Private form As Form
 
-    ' One thread runs the program each time, as Mono's Windows Forms posts to the first UI thread.
+    ' One thread runs the program each time: Mono's Windows Forms posts BackgroundWorker progress to
+    ' the first UI thread of the process.
     Private Shared Function StartProgramThread() As Thread
         Dim t As New Thread(Sub()
                                 For Each args As String() In runs.GetConsumingEnumerable()

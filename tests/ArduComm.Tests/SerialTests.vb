@@ -121,8 +121,10 @@ Public Class SerialTests
             peer.Send("lo|BAD;te")
             Thread.Sleep(300)
             peer.Send("xt|P;x|")
-            ProgramRunner.WaitFor(Function() Rows(run, frm.olvRestTraffic).Length >= 5)
-            Assert.Equal({"OUT:H_SH", "IN:H_SH", "IN:Μήνυμα:Hello", "BAD:text", "BAD:Σφάλμα:P;x"}, Rows(run, frm.olvRestTraffic))
+            ' The ping timer's own traffic is left out.
+            Dim messages As Func(Of String()) = Function() Rows(run, frm.olvRestTraffic).Where(Function(r) Not r.EndsWith(":PING")).ToArray()
+            ProgramRunner.WaitFor(Function() messages().Length >= 5)
+            Assert.Equal({"OUT:H_SH", "IN:H_SH", "IN:Μήνυμα:Hello", "BAD:text", "BAD:Σφάλμα:P;x"}, messages())
         End Using
     End Sub
 
