@@ -29,7 +29,7 @@ Public Module SerialEvents
         While True
             For Each port As SerialPort In OpenPorts()
                 Try
-                    If port.IsOpen AndAlso port.BytesToRead > 0 Then onDataReceived.Invoke(port, New Object() {chars})
+                    If port IsNot Nothing AndAlso port.IsOpen AndAlso port.BytesToRead > 0 Then onDataReceived.Invoke(port, New Object() {chars})
                 Catch ex As Exception
                     ' The port was closed meanwhile, or the handler failed; the next pass goes on.
                 End Try
@@ -44,7 +44,7 @@ Public Module SerialEvents
         Try
             For Each form As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                 For Each field As FieldInfo In form.GetType().GetFields(BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
-                    If field.FieldType Is GetType(SerialPort) AndAlso field.GetValue(form) IsNot Nothing Then ports.Add(CType(field.GetValue(form), SerialPort))
+                    If field.FieldType Is GetType(SerialPort) Then ports.Add(CType(field.GetValue(form), SerialPort))
                 Next
             Next
         Catch ex As Exception

@@ -28,12 +28,12 @@ Public Class FormTests
                          End Sub)
                 Thread.Sleep(30)
             Next
-            Dim times As Integer() = run.OnUi(Function() frm.lv.Items.Cast(Of ListViewItem)().Select(Function(r) CInt(r.SubItems(1).Text)).ToArray())
+            Dim readTimes As Func(Of Integer()) = Function() run.OnUi(Function() frm.lv.Items.Cast(Of ListViewItem)().Select(Function(r) CInt(r.SubItems(1).Text)).ToArray())
+            Dim times As Integer() = readTimes()
             Assert.Equal({"10", "-20", "30"}, run.OnUi(Function() frm.lv.Items.Cast(Of ListViewItem)().Select(Function(r) r.Text).ToArray()))
 
             run.OnUi(Sub() frm.bt.PerformClick())
-            Assert.Equal({times(0), times(1) - times(0), times(2) - times(1)},
-                         run.OnUi(Function() frm.lv.Items.Cast(Of ListViewItem)().Select(Function(r) CInt(r.SubItems(1).Text)).ToArray()))
+            Assert.Equal({times(0), times(1) - times(0), times(2) - times(1)}, readTimes())
         End Using
     End Sub
 

@@ -14,12 +14,11 @@ Friend Class ProgramRunner
     Public ReadOnly Console As New StringWriter()
     Private Shared ReadOnly runs As New Concurrent.BlockingCollection(Of String())()
     Private Shared ReadOnly ended As New AutoResetEvent(False)
-    Private Shared ReadOnly program As Thread = StartProgramThread()
     Private form As Form
 
     ' One thread runs the program each time: Mono's Windows Forms posts BackgroundWorker progress to
     ' the first UI thread of the process.
-    Private Shared Function StartProgramThread() As Thread
+    Shared Sub New()
         Dim t As New Thread(Sub()
                                 For Each args As String() In runs.GetConsumingEnumerable()
                                     GetType(frmMain).Assembly.EntryPoint.Invoke(Nothing, New Object() {args})
@@ -29,8 +28,7 @@ Friend Class ProgramRunner
         t.SetApartmentState(ApartmentState.STA)
         t.IsBackground = True
         t.Start()
-        Return t
-    End Function
+    End Sub
 
     Public Sub New(ParamArray args As String())
         System.Console.SetOut(TextWriter.Synchronized(Me.Console))
