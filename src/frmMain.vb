@@ -202,8 +202,9 @@ Public Class frmMain
         Else
             Try
                 ' This form is never shown; it only hosts InputConsumer on the worker thread.
-                ' Because InputQueue is Shared, it reads what this form's port produces.
-                Dim frmm As New frmMain
+                ' Because InputQueue is Shared, it reads what this form's port produces. While the
+                ' worker still serves an earlier connection, no new one is made.
+                Dim frmm As frmMain = If(bwConsumer.IsBusy, Nothing, New frmMain)
                 bwConsumer.RunWorkerAsync(frmm)
                 SerialConnect()
             Catch ex As Exception
@@ -371,9 +372,10 @@ Public Class frmMain
                     ' below instead mark the last command entry as acknowledged.
                     Case "P"
                         '===================== Διαχείριση PITCH ACK: =====================
-                        If PitchHistory(PitchHistory.Count - 1).Data = CInt(msg(1)) Then
-                            ' The ACK matches the last value sent, so resending stops. An ACK for
-                            ' an older value leaves the timer running.
+                        If PitchHistory(PitchHistory.Count - 1).Data = CInt(msg(1)) AndAlso tbPitch.Value = CInt(msg(1)) Then
+                            ' The ACK matches the last value sent and the slider, so resending
+                            ' stops. An ACK for an older value, or a newer slider value still to
+                            ' be sent, leaves the timer running.
                             timPPush.Enabled = False
                         End If
                         ' Runs whether or not the value matched, so every ACK is listed.
@@ -385,7 +387,7 @@ Public Class frmMain
 
                     Case "R"
                         '===================== Διαχείριση ROLL ACK: =====================
-                        If RollHistory(RollHistory.Count - 1).Data = CInt(msg(1)) Then
+                        If RollHistory(RollHistory.Count - 1).Data = CInt(msg(1)) AndAlso tbRoll.Value = CInt(msg(1)) Then
                             timRPush.Enabled = False
                         End If
                         RollHistory.Add(New ControlPacket(True, msg(1)))
@@ -397,7 +399,7 @@ Public Class frmMain
                     Case "Y"
                         '===================== Διαχείριση YAW ACK: =====================
                         If CInt(msg(1)) = YawHistory(YawHistory.Count - 1).Data Then
-                            timYPush.Enabled = False
+                            If tbYaw.Value = CInt(msg(1)) Then timYPush.Enabled = False
                             YawHistory(YawHistory.Count - 1).IsAcknowledge = True
                             ' Row index equals history index because PushToSerial adds to both
                             ' together.
@@ -407,7 +409,7 @@ Public Class frmMain
                     Case "T"
                         '===================== Διαχείριση THROTTLE ACK: =====================
                         If CInt(msg(1)) = ThrottleHistory(ThrottleHistory.Count - 1).Data Then
-                            timTPush.Enabled = False
+                            If tbThrotlle.Value = CInt(msg(1)) Then timTPush.Enabled = False
                             ThrottleHistory(ThrottleHistory.Count - 1).IsAcknowledge = True
                             lvThrottle.Items(ThrottleHistory.Count - 1).ImageKey = "ACK"
                         End If
@@ -554,6 +556,10 @@ Public Class frmMain
     ''' −100..100, Yaw −50..50, Throttle 0..100.
     ''' </summary>
     Private Sub PushToSerial(ByVal header As String, ByVal value As Integer, ByRef HistoryList As Collection(Of ControlPacket), ByRef lv As ListView, ByRef tim As System.Windows.Forms.Timer)
+        ' Nothing goes to a closed port; the timer stays enabled, so the value goes out after the
+        ' next handshake.
+        If Not ArduinoConnected Then Exit Sub
+
         SerialSend(header & ";" & value, False)
 
         ' Stored unacknowledged; only a matching ACK stops the resends.

@@ -78,6 +78,16 @@ Public Class SerialTests
             Assert.Equal("ACK:10", Rows(run, frm.lvPitch).Last())
             Assert.False(run.OnUi(Function() frm.timPPush.Enabled OrElse frm.timRPush.Enabled))
 
+            ' A late acknowledgement of the old value does not drop a newer one still waiting to go out.
+            run.OnUi(Sub()
+                         frm.nudPitch.Value = 20
+                         frm.timPPush.Interval = 60000
+                     End Sub)
+            peer.Send("P;10|")
+            ProgramRunner.WaitFor(Function() Rows(run, frm.lvPitch).Count(Function(r) r = "ACK:10") = 2)
+            run.OnUi(Sub() frm.timPPush.Interval = 50)
+            ProgramRunner.WaitFor(Function() peer.Received.Contains("P;20|"))
+
             ' Yaw marks its last command row as acknowledged instead of adding a row.
             run.OnUi(Sub() frm.nudYaw.Value = -5)
             ProgramRunner.WaitFor(Function() peer.Received.Contains("Y;-5|"))
@@ -130,8 +140,11 @@ Public Class SerialTests
 
     <Fact>
     Public Sub DisconnectsOnlyAfterConfirmation()
-        Using peer As New SerialPeer(arduino:=True), run As New ProgramRunner()
-            Dim frm As frmMain = Connect(run)
+        Using peer As New SerialPeer(arduino:=False), run As New ProgramRunner()
+            Dim frm As frmMain = Connect(run, peer)
+            ' A Throttle value left unacknowledged.
+            run.OnUi(Sub() frm.nudThrottle.Value = 30)
+            ProgramRunner.WaitFor(Function() peer.Received.Contains("T;30|"))
             For Each answer As String In {"Cancel", "OK"}
                 Dim click As IAsyncResult = frm.BeginInvoke(New Action(Sub() frm.tsbConnect.PerformClick()))
                 ProgramRunner.WaitFor(Function() Application.OpenForms.OfType(Of Form)().Any(Function(f) f IsNot frm))
@@ -147,6 +160,12 @@ Public Class SerialTests
                          Assert.True(frm.mtbCOMPort.Enabled)
                          Assert.False(frm.spSerial.IsOpen)
                      End Sub)
+            ' Its resending stops with no error box, and takes up again once connected anew.
+            Thread.Sleep(500)
+            Assert.Equal({frm}, Application.OpenForms.OfType(Of Form)())
+            Dim sent As Integer = Count(peer.Received, "T;30|")
+            Connect(run, peer)
+            ProgramRunner.WaitFor(Function() Count(peer.Received, "T;30|") > sent)
         End Using
     End Sub
 End Class
