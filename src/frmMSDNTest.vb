@@ -101,7 +101,7 @@ Public Class Producer
 				' Refills the queue to 20 items on every pass while holding the lock.
 				While _queue.Count < 20
 					_queue.Enqueue(r.Next(0, 100))
-					_syncEvents.NewItemEvent.[Set]()
+					_syncEvents.NewItemEvent.Set()
 					count += 1
 				End While
 			End SyncLock

@@ -6,7 +6,7 @@ Partial Public Class frmYodaTest
 		InitializeComponent()
 	End Sub
 	Private Sub frmYodaTest_Load(sender As Object, e As EventArgs) Handles Me.Load
-		Me.Main()
+		Main()
 	End Sub
 	Private Shared queue As ProducerConsumer
 	Public Shared Sub Main()
@@ -19,9 +19,9 @@ Partial Public Class frmYodaTest
 		While i < 10
 			Console.WriteLine("Producing {0}", i)
 			queue.Produce(i)
-			Thread.Sleep(r.[Next](1000))
-			' Advances i by one, so ten items, 0 to 9, are produced.
-			Math.Max(Threading.Interlocked.Increment(i), i - 1)
+			Thread.Sleep(r.Next(1000))
+			' Ten items, 0 to 9, are produced.
+			i += 1
 		End While
 
 	End Sub ' Main
@@ -33,8 +33,8 @@ Partial Public Class frmYodaTest
 		While i < 10
 			Dim o As Object = queue.Consume()
 			Console.WriteLine(vbTab & vbTab & vbTab & vbTab & "Consuming {0}", o)
-			Thread.Sleep(r.[Next](1000))
-			Math.Max(Threading.Interlocked.Increment(i), i - 1)
+			Thread.Sleep(r.Next(1000))
+			i += 1
 		End While
 	End Sub
 End Class
