@@ -544,10 +544,10 @@ Public Class frmMain
     Private Sub timRPush_Tick(sender As Object, e As EventArgs) Handles timRPush.Tick
         PushToSerial("R", tbRoll.Value, RollHistory, lvRoll, timRPush)
     End Sub
-    Private Sub timΥPush_Tick(sender As Object, e As EventArgs) Handles timYPush.Tick
+    Private Sub timYPush_Tick(sender As Object, e As EventArgs) Handles timYPush.Tick
         PushToSerial("Y", tbYaw.Value, YawHistory, lvYaw, timYPush)
     End Sub
-    Private Sub timΤPush_Tick(sender As Object, e As EventArgs) Handles timTPush.Tick
+    Private Sub timTPush_Tick(sender As Object, e As EventArgs) Handles timTPush.Tick
         PushToSerial("T", tbThrotlle.Value, ThrottleHistory, lvThrottle, timTPush)
     End Sub
 
