@@ -270,8 +270,8 @@ Public Class frmMain
 
             If IsRestTraffic Then
                 RestTraffic.Add(New GenericPacket(GenericPacket.PacketInfo.Outgoing, str, Date.Now))
-                olvRestTraffic.AddObject((RestTraffic(RestTraffic.Count - 1)))
-                olvRestTraffic.EnsureVisible((RestTraffic.Count - 1))
+                olvRestTraffic.AddObject(RestTraffic(RestTraffic.Count - 1))
+                olvRestTraffic.EnsureVisible(RestTraffic.Count - 1)
             End If
         Catch ex As System.IO.IOException
             SerialDisconnect()
@@ -298,7 +298,7 @@ Public Class frmMain
         ' Never ends; runs on the worker thread for the life of the process.
         While True
             Dim msg As String = InputQueue.Consume()
-            Console.WriteLine("" & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "First-Level Consuming: " & msg)
+            Console.WriteLine(vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "First-Level Consuming: " & msg)
 
             '===================== INPUT PRE-PROCESSING: =====================
             msg = PreviousData + msg
@@ -308,7 +308,7 @@ Public Class frmMain
 
             ' A chunk made only of "|" gives no entries, and nothing is reported.
             If msgs.Length > 0 Then
-                If msg.EndsWith(New String("|".ToCharArray())) Then
+                If msg.EndsWith("|") Then
                     'Every message must end with a |. 
                     'If the msg ends with a |, there is no part left to assign to the next consume (disrupted message).
                     PreviousData = ""
@@ -335,7 +335,7 @@ Public Class frmMain
         Dim i As Integer = 0
 
         For i = 0 To msgs.Length - 1
-            Console.WriteLine("" & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "Second-Level Consuming: " & msgs(i))
+            Console.WriteLine(vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "Second-Level Consuming: " & msgs(i))
 
             Dim msg As String() = msgs(i).Split(";".ToCharArray())
 
@@ -352,8 +352,8 @@ Public Class frmMain
                             tslConnInfo.BackColor = SystemColors.Control
                             tslConnInfo.Text = "Συνδέθηκε."
                             RestTraffic.Add(New GenericPacket(GenericPacket.PacketInfo.Incoming, "H_SH", Date.Now))
-                            olvRestTraffic.AddObject((RestTraffic(RestTraffic.Count - 1)))
-                            olvRestTraffic.EnsureVisible((RestTraffic.Count - 1))
+                            olvRestTraffic.AddObject(RestTraffic(RestTraffic.Count - 1))
+                            olvRestTraffic.EnsureVisible(RestTraffic.Count - 1)
                             timPing.Enabled = True
                             pnlControl.Enabled = True
                         End If
@@ -364,8 +364,8 @@ Public Class frmMain
                         timPingInOff.Enabled = True
                         If tsbLogPING.Checked Then
                             RestTraffic.Add(New GenericPacket(GenericPacket.PacketInfo.Incoming, "PING", Date.Now))
-                            olvRestTraffic.AddObject((RestTraffic(RestTraffic.Count - 1)))
-                            olvRestTraffic.EnsureVisible((RestTraffic.Count - 1))
+                            olvRestTraffic.AddObject(RestTraffic(RestTraffic.Count - 1))
+                            olvRestTraffic.EnsureVisible(RestTraffic.Count - 1)
                         End If
 
                     ' Pitch and Roll add the ACK as a new history entry and row. Yaw and Throttle
@@ -416,23 +416,23 @@ Public Class frmMain
 
                     Case "BAD"
                         RestTraffic.Add(New GenericPacket(GenericPacket.PacketInfo.BadTransmission, msg(1), Date.Now))
-                        olvRestTraffic.AddObject((RestTraffic(RestTraffic.Count - 1)))
-                        olvRestTraffic.EnsureVisible((RestTraffic.Count - 1))
+                        olvRestTraffic.AddObject(RestTraffic(RestTraffic.Count - 1))
+                        olvRestTraffic.EnsureVisible(RestTraffic.Count - 1)
 
                     ' Unknown headers are logged as plain incoming traffic.
                     Case Else
                         'Το "BAD" μήνυμα σε περίπτωση Exception φαίνεται στο catch.
                         RestTraffic.Add(New GenericPacket(GenericPacket.PacketInfo.Incoming, "Μήνυμα:" & msgs(i), Date.Now))
-                        olvRestTraffic.AddObject((RestTraffic(RestTraffic.Count - 1)))
-                        olvRestTraffic.EnsureVisible((RestTraffic.Count - 1))
+                        olvRestTraffic.AddObject(RestTraffic(RestTraffic.Count - 1))
+                        olvRestTraffic.EnsureVisible(RestTraffic.Count - 1)
                 End Select
 
             Catch ex As Exception
                 ' Covers a missing field after ";", a non-numeric value and an ACK arriving before
                 ' any command.
                 RestTraffic.Add(New GenericPacket(GenericPacket.PacketInfo.BadTransmission, "Σφάλμα:" & msgs(i), Date.Now))
-                olvRestTraffic.AddObject((RestTraffic(RestTraffic.Count - 1)))
-                olvRestTraffic.EnsureVisible((RestTraffic.Count - 1))
+                olvRestTraffic.AddObject(RestTraffic(RestTraffic.Count - 1))
+                olvRestTraffic.EnsureVisible(RestTraffic.Count - 1)
             End Try
         Next
     End Sub
